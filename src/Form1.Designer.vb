@@ -1,0 +1,66 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RecoverToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AlwaysOnTopToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents About21HosterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GameSettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MacroSettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SayHowToPlayToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListView1 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents lblTime As System.Windows.Forms.Label
+    Friend WithEvents lblRounds As System.Windows.Forms.Label
+    Friend WithEvents lblRound As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents lblTimer As System.Windows.Forms.Label
+    Friend WithEvents btnMacro4 As System.Windows.Forms.Button
+    Friend WithEvents btnMacro2 As System.Windows.Forms.Button
+    Friend WithEvents btnMacro3 As System.Windows.Forms.Button
+    Friend WithEvents btnMacro1 As System.Windows.Forms.Button
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents btnListPlayers As System.Windows.Forms.Button
+    Friend WithEvents btnListScores As System.Windows.Forms.Button
+    Friend WithEvents btnDPWinners As System.Windows.Forms.Button
+    Friend WithEvents btnDrawNumber As System.Windows.Forms.Button
+    Friend WithEvents btnSayMissing As System.Windows.Forms.Button
+    Friend WithEvents btnGetNumbers As System.Windows.Forms.Button
+    Friend WithEvents btnCallforNumbers As System.Windows.Forms.Button
+    Friend WithEvents btnNextRound As System.Windows.Forms.Button
+    Friend WithEvents btnDPCaller As System.Windows.Forms.Button
+    Friend WithEvents btnStartGame As System.Windows.Forms.Button
+    Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
+    Friend WithEvents btnMacro8 As System.Windows.Forms.Button
+    Friend WithEvents btnMacro6 As System.Windows.Forms.Button
+    Friend WithEvents btnMacro7 As System.Windows.Forms.Button
+    Friend WithEvents btnMacro5 As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents DeletePlayerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ListTopWinnersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListTopAndDPWinnersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ListView2 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader16 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader18 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AddMonthlyScoresToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListMonthlyScoresToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteMonthlyScoresToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents JackpotToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip3 As System.Windows.Forms.ContextMenuStrip
+
+End Class
