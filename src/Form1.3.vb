@@ -571,7 +571,7 @@ Partial Public Class Form1
                     value = NumHold(0).Substring(9)
 
                     ' Matches the first column only, against the whole name rather than a prefix.
-                    item2 = ListView1.FindItemWithText(value, False, 0, False)
+                    item2 = If(ListView1.Items.Count = 0, Nothing, ListView1.FindItemWithText(value, False, 0, False))
                     'Check if no player exists and then add to ListView
                     'Else statement sets and confirms value is set
                     If item2 Is Nothing Then

@@ -69,7 +69,7 @@ Partial Public Class Form1
                     ' Only the text after the first colon is read as the number. Substring(9)
                     ' drops the nine-character "ESP from " prefix and leaves the sender's name.
                     Dim aName As String = result(0).Substring(9)
-                    Dim myitem As ListViewItem = ListView1.FindItemWithText(aName)
+                    Dim myitem As ListViewItem = If(ListView1.Items.Count = 0, Nothing, ListView1.FindItemWithText(aName, False, 0, False))
                     If myitem Is Nothing Then
                         Dim data = New String() {"", "", "", ""}
                         Dim myNewitem As New ListViewItem(data)
@@ -205,14 +205,14 @@ Partial Public Class Form1
                     ' The key holds the name and the sum so far. Speaking appends ") = ...",
                     ' giving "Name - (12 + 7) = 19". The value keeps the raw sum, so busts stay
                     ' above 21.
-                    UserScores.Add(item.Text & " - (" & item.SubItems(1).Text & " + " & numberDrawn & ")", newscore) 'Add The score to Dictionary
+                    UserScores.Add(item.Text & " - (" & item.SubItems(1).Text & " + " & numberDrawn, newscore) 'Add The score to Dictionary
                 Else
-                    UserScores.Add(item.Text & " - (" & item.SubItems(1).Text & " + " & numberDrawn & ")", newscore) 'Add The score to Dictionary
+                    UserScores.Add(item.Text & " - (" & item.SubItems(1).Text & " + " & numberDrawn, newscore) 'Add The score to Dictionary
                 End If
             Else
                 ' -1 marks a player with no number. In descending order these come last, after the
                 ' busts and the scores.
-                UserScores.Add(item.Text & " - (" & item.SubItems(1).Text & " + " & numberDrawn & ")", -1) 'Add The score to Dictionary
+                UserScores.Add(item.Text & " - (" & item.SubItems(1).Text & " + " & numberDrawn, -1) 'Add The score to Dictionary
             End If
 
         Next

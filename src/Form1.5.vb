@@ -3,8 +3,6 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Declare Ansi Function DapiSpeak Lib "vzdapi.dll" (ByRef txt As String, ByVal Timeout As Integer) As Boolean
-
     Private Sub DeletePlayerToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles DeletePlayerToolStripMenuItem.Click
         ' With nothing selected the loop does nothing, but the list file is still rewritten below.
         If Me.ListView1.SelectedItems.Count < 1 Then
@@ -87,7 +85,7 @@ Partial Public Class Form1
                 Dim rank As Integer = 0
                 Dim list As New List(Of String)
                 For i As Integer = 0 To numbers.Count - 1
-                    Dim lvi As ListViewItem = tempView.FindItemWithText(numbers(i).ToString)
+                    Dim lvi As ListViewItem = tempView.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(numbers(i)))
                     ' Removing the found copy lets a later equal score find the next player
                     ' holding it.
                     tempView.Items.RemoveAt(lvi.Index)

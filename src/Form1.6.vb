@@ -10,11 +10,6 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' External speech call. Every call here passes 5000 as the Timeout.
-    ''' </summary>
-    Private Declare Function DapiSpeak Lib "vzdapi.dll" (ByVal txt As String, ByVal Timeout As Integer) As Boolean
-
-    ''' <summary>
     ''' Announces the top winners by score and copies tied players to the tiebreaker list on Form6.
     ''' Scores come from the fourth column (index 3) and names from the first. Each branch repeats
     ''' the same steps for one value of TopNumPlayers.
@@ -69,10 +64,10 @@ Partial Public Class Form1
 
                 Dim namelist3 As New List(Of String)
                 For j = 0 To list3.Count - 1
-                    ' The lookup is by text, and each copy found is removed on the next line.
+                    ' The lookup is by points, and each copy found is removed on the next line.
                     ' Players who share a score are therefore taken one after another, and the
                     ' same item is not returned twice.
-                    Dim lsitem231 As ListViewItem = vote_list33.FindItemWithText(list3.Item(j).ToString)
+                    Dim lsitem231 As ListViewItem = vote_list33.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list3.Item(j)))
                     vote_list33.Items.RemoveAt(lsitem231.Index)
                     ' i3 is a dense rank that rises only when the score changes. Scores 50, 50,
                     ' 40, 30 give ranks 1, 1, 2, 3, so both 50s share first place and a top three
@@ -160,9 +155,9 @@ Partial Public Class Form1
 
                 Dim namelist4 As New List(Of String)
                 For j = 0 To list4.Count - 1
-                    ' Same text lookup as in the top-three branch. Removing the match lets tied
+                    ' Same points lookup as in the top-three branch. Removing the match lets tied
                     ' players be taken in turn.
-                    Dim lsitem232 As ListViewItem = vote_list44.FindItemWithText(list4.Item(j).ToString)
+                    Dim lsitem232 As ListViewItem = vote_list44.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list4.Item(j)))
                     vote_list44.Items.RemoveAt(lsitem232.Index)
                     ' Dense rank: tied scores share a place, and a top four covers four distinct
                     ' scores.
@@ -250,8 +245,8 @@ Partial Public Class Form1
 
                 Dim namelist5 As New List(Of String)
                 For j = 0 To list5.Count - 1
-                    ' Same text lookup. Removing the match lets tied players be taken in turn.
-                    Dim lsitem235 As ListViewItem = vote_list55.FindItemWithText(list5.Item(j).ToString)
+                    ' Same points lookup. Removing the match lets tied players be taken in turn.
+                    Dim lsitem235 As ListViewItem = vote_list55.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list5.Item(j)))
                     vote_list55.Items.RemoveAt(lsitem235.Index)
                     ' Dense rank over distinct scores. With five ranks, tied scores can make the
                     ' list longer than five names.
@@ -337,8 +332,8 @@ Partial Public Class Form1
                 Dim i2 As Integer = 0
                 Dim namelist2 As New List(Of String)
                 For j = 0 To list2.Count - 1
-                    ' Same text lookup. Removing the match lets tied players be taken in turn.
-                    Dim lsitem222 As ListViewItem = vote_list22.FindItemWithText(list2.Item(j).ToString)
+                    ' Same points lookup. Removing the match lets tied players be taken in turn.
+                    Dim lsitem222 As ListViewItem = vote_list22.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list2.Item(j)))
                     vote_list22.Items.RemoveAt(lsitem222.Index)
                     ' Dense rank: for example, scores 20, 20, 15 give two players on rank 1 and
                     ' one on rank 2.
@@ -417,8 +412,8 @@ Partial Public Class Form1
                 Dim i1 As Integer = 0
                 Dim namelist1 As New List(Of String)
                 For j = 0 To list1.Count - 1
-                    ' Same text lookup. Removing the match lets tied players be taken in turn.
-                    Dim lsitem221 As ListViewItem = vote_list11.FindItemWithText(list1.Item(j).ToString)
+                    ' Same points lookup. Removing the match lets tied players be taken in turn.
+                    Dim lsitem221 As ListViewItem = vote_list11.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list1.Item(j)))
                     vote_list11.Items.RemoveAt(lsitem221.Index)
                     If Last1 <> CInt(list1.Item(j)) Then
                         Last1 = list1.Item(j)

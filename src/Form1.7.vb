@@ -63,7 +63,7 @@ Partial Public Class Form1
                     For i As Integer = 0 To list.Count - 1
                         ' Removing each match means the next equal score finds a different player.
                         ' Tied players are then each picked once.
-                        Dim dlv As ListViewItem = lv.FindItemWithText(list(i).ToString)
+                        Dim dlv As ListViewItem = lv.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list(i)))
                         lv.Items.RemoveAt(dlv.Index)
                         ' count is the rank among distinct scores. For 21, 21, 18, 15 it goes 1,
                         ' 1, 2, 3.
@@ -139,7 +139,7 @@ Partial Public Class Form1
                     Dim count As Integer = 0
                     Dim TopItems As New List(Of String)
                     For i As Integer = 0 To list.Count - 1
-                        Dim dlv As ListViewItem = lv.FindItemWithText(list(i).ToString)
+                        Dim dlv As ListViewItem = lv.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list(i)))
                         lv.Items.RemoveAt(dlv.Index)
                         If t <> CInt(list(i)) Then
                             t = list(i)
@@ -206,7 +206,7 @@ Partial Public Class Form1
                     Dim count As Integer = 0
                     Dim TopItems As New List(Of String)
                     For i As Integer = 0 To list.Count - 1
-                        Dim dlv As ListViewItem = lv.FindItemWithText(list(i).ToString)
+                        Dim dlv As ListViewItem = lv.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list(i)))
                         lv.Items.RemoveAt(dlv.Index)
                         If t <> CInt(list(i)) Then
                             t = list(i)
@@ -279,7 +279,7 @@ Partial Public Class Form1
                     Dim count As Integer = 0
                     Dim TopItems As New List(Of String)
                     For i As Integer = 0 To list.Count - 1
-                        Dim dlv As ListViewItem = lv.FindItemWithText(list(i).ToString)
+                        Dim dlv As ListViewItem = lv.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list(i)))
                         lv.Items.RemoveAt(dlv.Index)
                         If t <> CInt(list(i)) Then
                             t = list(i)
@@ -343,7 +343,7 @@ Partial Public Class Form1
                     Dim count As Integer = 0
                     Dim TopItems As New List(Of String)
                     For i As Integer = 0 To list.Count - 1
-                        Dim dlv As ListViewItem = lv.FindItemWithText(list(i).ToString)
+                        Dim dlv As ListViewItem = lv.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list(i)))
                         lv.Items.RemoveAt(dlv.Index)
                         If t <> CInt(list(i)) Then
                             t = list(i)
@@ -514,6 +514,16 @@ Partial Public Class Form1
         End If
     End Sub
     ''' <summary>
+    ''' Writes dicPlayer back to Monthly.txt, one "name|total" line each, as LoadData reads it.
+    ''' </summary>
+    Private Sub WritePlayerData()
+        Dim Stream As New IO.StreamWriter("Monthly.txt")
+        For Each player As KeyValuePair(Of String, Integer) In dicPlayer
+            Stream.WriteLine(player.Key & "|" & player.Value)
+        Next
+        Stream.Close()
+    End Sub
+    ''' <summary>
     ''' Adds each current player's score to their monthly total after a Yes confirmation. For
     ''' example, Bob at 40 in the file who scored 21 tonight becomes 61.
     ''' </summary>
@@ -558,6 +568,114 @@ Partial Public Class Form1
             MessageBox.Show(ex.Message)
 
         End Try
+    End Sub
+    ''' <summary>
+    ''' Speaks each name with its monthly total from Monthly.txt, highest first.
+    ''' </summary>
+    Private Sub ListMonthlyScoresToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListMonthlyScoresToolStripMenuItem.Click
+        TalkDelay = My.Settings.TalkDelay
+        ESPDelay = My.Settings.ESPDelay
+        Try
+            LoadData()
+            If dicPlayer.Count = 0 Then
+                Dim msg, title As String
+                Dim response As DialogResult
+                msg = "No Monthly scores have been added!"
+                title = "Monthly scores not found!"
+                response = MessageBox.Show(msg, title, MessageBoxButtons.OK,
+                     MessageBoxIcon.Warning)
+            Else
+                Dim sortedScores = From score In dicPlayer
+                                   Order By score.Value Descending
+                For Each item As KeyValuePair(Of String, Integer) In sortedScores
+                    DapiSpeak(item.Key & " = " & item.Value, 5000)
+                    Delay(TalkDelay)
+                Next
+                DapiSpeak("** End of List **", 5000)
+            End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Deletes Monthly.txt and the totals read from it after a Yes confirmation.
+    ''' </summary>
+    Private Sub DeleteMonthlyScoresToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteMonthlyScoresToolStripMenuItem.Click
+        TalkDelay = My.Settings.TalkDelay
+        ESPDelay = My.Settings.ESPDelay
+        Try
+            Dim msg, title As String
+            Dim response As DialogResult
+            msg = "Are you sure you want to Delete the Monthly Scores?"
+            title = "Delete Monthly Scores?"
+            response = MessageBox.Show(msg, title, MessageBoxButtons.YesNo,
+                MessageBoxIcon.Question)
+            If response = Windows.Forms.DialogResult.Yes Then
+                IO.File.Delete("Monthly.txt")
+                dicPlayer.Clear()
+                DapiSpeak("The Monthly scores have been deleted.", 5000)
+            End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
+    End Sub
+#End Region
+
+#Region " Round Points, Jackpot and Tiebreaker "
+    ''' <summary>
+    ''' Speaks each player's points of this round, column 2, highest first.
+    ''' </summary>
+    Private Sub ListRoundPointsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListRoundPointsToolStripMenuItem.Click
+        TalkDelay = My.Settings.TalkDelay
+        ESPDelay = My.Settings.ESPDelay
+
+        If ListView1.Items.Count = 0 Then
+            Dim msg, title As String
+            Dim response As DialogResult
+            msg = "No players in the list!"
+            title = "Players not found!"
+            response = MessageBox.Show(msg, title, MessageBoxButtons.OK,
+                 MessageBoxIcon.Warning)
+        Else
+            Dim RoundPoints As New Dictionary(Of String, Integer)
+            For Each lvi As ListViewItem In ListView1.Items
+                RoundPoints.Add(lvi.Text, CInt(lvi.SubItems(2).Text))
+            Next
+            Dim sortedPoints = From points In RoundPoints
+                               Order By points.Value Descending
+            For Each item As KeyValuePair(Of String, Integer) In sortedPoints
+                DapiSpeak(item.Key & " = " & item.Value, 5000)
+                Delay(TalkDelay)
+            Next
+            DapiSpeak("** End of Points **", 5000)
+        End If
+    End Sub
+
+    Private Sub JackpotToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JackpotToolStripMenuItem.Click
+        ' Exit disposes the jackpot window, so a new one gets the saved total, as at start-up.
+        Form5.TextBoxTotalJackpotAmount.Text = My.Settings.JackpotTotal
+        Form5.Show()
+    End Sub
+
+    Private Sub TiebreakerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TiebreakerToolStripMenuItem.Click
+        Form6.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Adds the selected players to the tiebreaker list with their points and 0 for the number
+    ''' sent, as List Top Winners adds a tied player. A double-click on the list does the same.
+    ''' </summary>
+    Private Sub AddPlayerToTiebreakerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddPlayerToTiebreakerToolStripMenuItem.Click, ListView1.DoubleClick
+        If ListView1.SelectedItems.Count < 1 Then
+            Dim message As String = "No Player is Selected!"
+            Dim title As String = "No Selected Player!"
+            Dim MB As DialogResult = MessageBox.Show(message, title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End If
+
+        For Each item As ListViewItem In ListView1.SelectedItems
+            Form6.ListViewTiebreaker.Items.Add(New ListViewItem(New String(2) {item.Text, item.SubItems(3).Text, 0}))
+        Next
+        Form6.ListViewTiebreaker.Columns.Item(0).Text = "Players " & Form6.ListViewTiebreaker.Items.Count
     End Sub
 #End Region
 

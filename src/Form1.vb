@@ -3,6 +3,7 @@ Imports System.Net.Sockets
 Imports System.Windows.Forms
 Imports System.Windows.Forms.ListView
 Imports System.Threading
+Imports System.Runtime.InteropServices
 
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
@@ -76,10 +77,10 @@ Partial Public Class Form1
     (ByVal Buffer As String, ByVal length As Integer, ByVal Timeout As Integer) As String
     'text to speech
     Private Declare Function DapiSpeak Lib "vzdapi.dll" _
-      (ByVal txt As String, ByVal Timeout As Integer) As Boolean
+      (<MarshalAs(UnmanagedType.LPStr)> ByVal txt As String, ByVal Timeout As Integer) As Boolean
     'text to speech with avatar
     Private Declare Function DapiESP Lib "vzdapi.dll" _
-    (ByVal Avatar As String, ByVal txt As String, _
+    (<MarshalAs(UnmanagedType.LPStr)> ByVal Avatar As String, <MarshalAs(UnmanagedType.LPStr)> ByVal txt As String, _
      ByVal Timeout As Integer) As Boolean
 
     'Form overrides dispose to clean up the component list.

@@ -192,9 +192,8 @@ Public Class Form6
                         ' "ESP from ", so the name is found only when the line begins with that
                         ' prefix.
                         sText = NumArray(0).Substring(9)
-                        ' FindItemWithText returns the first row whose text begins with the given
-                        ' name.
-                        nlvItem = ListViewTiebreaker.FindItemWithText(sText)
+                        ' FindItemWithText returns the row whose text is the given name.
+                        nlvItem = If(ListViewTiebreaker.Items.Count = 0, Nothing, ListViewTiebreaker.FindItemWithText(sText, False, 0, False))
                         ' Numbers outside 1 to 100 and senders not in the list are ignored without
                         ' a reply.
                         If nlvItem IsNot Nothing AndAlso (num >= 1 And num <= 100) Then
