@@ -585,13 +585,7 @@ Partial Public Class Form1
                 response = MessageBox.Show(msg, title, MessageBoxButtons.OK,
                      MessageBoxIcon.Warning)
             Else
-                Dim sortedScores = From score In dicPlayer
-                                   Order By score.Value Descending
-                For Each item As KeyValuePair(Of String, Integer) In sortedScores
-                    DapiSpeak(item.Key & " = " & item.Value, 5000)
-                    Delay(TalkDelay)
-                Next
-                DapiSpeak("** End of List **", 5000)
+                SpeakHighestFirst(dicPlayer, "** End of List **")
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -641,14 +635,21 @@ Partial Public Class Form1
             For Each lvi As ListViewItem In ListView1.Items
                 RoundPoints.Add(lvi.Text, CInt(lvi.SubItems(2).Text))
             Next
-            Dim sortedPoints = From points In RoundPoints
-                               Order By points.Value Descending
-            For Each item As KeyValuePair(Of String, Integer) In sortedPoints
-                DapiSpeak(item.Key & " = " & item.Value, 5000)
-                Delay(TalkDelay)
-            Next
-            DapiSpeak("** End of Points **", 5000)
+            SpeakHighestFirst(RoundPoints, "** End of Points **")
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Speaks each "name = points", highest first, then the closing line.
+    ''' </summary>
+    Private Sub SpeakHighestFirst(ByVal points As Dictionary(Of String, Integer), ByVal closing As String)
+        Dim sortedPoints = From score In points
+                           Order By score.Value Descending
+        For Each item As KeyValuePair(Of String, Integer) In sortedPoints
+            DapiSpeak(item.Key & " = " & item.Value, 5000)
+            Delay(TalkDelay)
+        Next
+        DapiSpeak(closing, 5000)
     End Sub
 
     Private Sub JackpotToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JackpotToolStripMenuItem.Click

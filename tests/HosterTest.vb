@@ -39,7 +39,10 @@ Public MustInherit Class HosterTest
                     Environment.CurrentDirectory = Application.StartupPath
                     DeleteGameFiles()
                     File.WriteAllText("vzchat.txt", "")
-                    Settings.Reset()
+                    For Each setting As Configuration.SettingsProperty In Settings.Properties
+                        Settings(setting.Name) = If(setting.PropertyType Is GetType(ArrayList), New ArrayList,
+                            ComponentModel.TypeDescriptor.GetConverter(setting.PropertyType).ConvertFromInvariantString(CStr(setting.DefaultValue)))
+                    Next
                     Settings.TalkDelay = 0.3
                     Settings.ESPDelay = 0.3
                     answerTimer.Start()

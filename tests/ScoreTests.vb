@@ -118,25 +118,46 @@ Public Class ScoreTests
     End Sub
 
     <Fact>
-    Public Sub MonthlyScoresAddUpListHighestFirstAndDelete()
+    Public Sub AddMonthlyScoresAddsTonightsTotalsAfterYes()
         Run(Sub()
                 File.WriteAllLines("Monthly.txt", {"Zed|50", "Bob|40"})
                 Dim main = Recovered("Ann|5|14|30|", "Bob|9|20|45|")
                 Answer(DialogResult.No)
                 Choose(main.AddMonthlyScoresToolStripMenuItem)
+                Assert.Equal({"Zed|50", "Bob|40"}, File.ReadAllLines("Monthly.txt"))
                 Answer(DialogResult.Yes)
                 Choose(main.AddMonthlyScoresToolStripMenuItem)
                 Assert.Equal({"Host: Current scores have been added to the Monthly scores."}, Said())
                 Assert.Equal({"Zed|50", "Bob|85", "Ann|30"}, File.ReadAllLines("Monthly.txt"))
+                Assert.Equal({"Add to Monthly Scores?: Are you sure you want to Add to Monthly Scores?"}, Shown.Distinct())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ListMonthlyScoresSpeaksThemHighestFirstOrWarns()
+        Run(Sub()
+                Dim main = Recovered("Ann|5|14|30|")
+                Choose(main.ListMonthlyScoresToolStripMenuItem)
+                Assert.Equal({"Monthly scores not found!: No Monthly scores have been added!"}, Shown)
+                File.WriteAllLines("Monthly.txt", {"Zed|50", "Bob|85", "", "Ann|30"})
                 Choose(main.ListMonthlyScoresToolStripMenuItem)
                 Assert.Equal({"Host: Bob = 85", "Host: Zed = 50", "Host: Ann = 30", "Host: ** End of List **"}, Said())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteMonthlyScoresDeletesThemAfterYes()
+        Run(Sub()
+                File.WriteAllLines("Monthly.txt", {"Zed|50"})
+                Dim main = Recovered("Ann|5|14|30|")
+                Answer(DialogResult.No)
+                Choose(main.DeleteMonthlyScoresToolStripMenuItem)
+                Assert.True(File.Exists("Monthly.txt"))
                 Answer(DialogResult.Yes)
                 Choose(main.DeleteMonthlyScoresToolStripMenuItem)
                 Assert.Equal({"Host: The Monthly scores have been deleted."}, Said())
                 Assert.False(File.Exists("Monthly.txt"))
-                Choose(main.ListMonthlyScoresToolStripMenuItem)
-                Assert.Equal("Monthly scores not found!: No Monthly scores have been added!", Shown.Last())
-                Assert.Equal(4, Shown.Count)
+                Assert.Equal({"Delete Monthly Scores?: Are you sure you want to Delete the Monthly Scores?"}, Shown.Distinct())
             End Sub)
     End Sub
 

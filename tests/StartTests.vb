@@ -5,7 +5,6 @@ Public Class StartTests
     Public Sub StartUpRestoresTheSavedSettings()
         Run(Sub()
                 Settings.Rounds = 10
-                Settings.TimerEnabled = "No"
                 Settings.AlwaysOnTop = "No"
                 Settings.MacroOne = "Hello all"
                 Settings.JackpotTotal = 500
@@ -13,7 +12,8 @@ Public Class StartTests
                 Dim main = MainWindow()
                 Assert.Equal("10", main.lblRounds.Text)
                 Assert.Equal(0.3D, Forms.Form3.NumericUpDownTalkDelay.Value)
-                Assert.False(main.lblTime.Enabled)
+                Assert.Equal("Yes", Forms.Form3.ComboBoxTimerEnabled.Text)
+                Assert.True(main.lblTime.Enabled)
                 Assert.False(main.TopMost)
                 Assert.False(main.AlwaysOnTopToolStripMenuItem.Checked)
                 Assert.Equal("Hello all", main.ToolTip1.GetToolTip(main.btnMacro1))

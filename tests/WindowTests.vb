@@ -43,7 +43,7 @@ Public Class WindowTests
                 Assert.True(main.AlwaysOnTopToolStripMenuItem.Checked)
                 Choose(main.AlwaysOnTopToolStripMenuItem)
                 Assert.False(main.TopMost)
-                Assert.Equal("No", Settings.AlwaysOnTop)
+                Assert.Equal("No", New Hoster.My.MySettings().AlwaysOnTop)
                 Choose(main.AlwaysOnTopToolStripMenuItem)
                 Assert.True(main.TopMost)
                 Assert.True(main.AlwaysOnTopToolStripMenuItem.Checked)
