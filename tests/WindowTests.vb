@@ -166,7 +166,7 @@ Public Class WindowTests
                                        macros.NumericUpDownMacro.Value = 3
                                        Assert.Equal("Old", macros.RichTextBoxMacros.Text)
                                        macros.RichTextBoxMacros.Text = "Good luck"
-                                       Raise(macros.btnFace2, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
+                                       Click(macros.btnFace2)
                                        macros.btnSaveMacro.PerformClick()
                                        macros.btnExitSettings.PerformClick()
                                    End Sub)
