@@ -564,8 +564,9 @@ Partial Public Class Form1
                 If IsNumeric(NumHold(1).Trim) Then
 
                     ' CInt rounds numeric text that is not whole, so "7.6" counts as 8. Whole
-                    ' values outside 1 to 20 pass IsNumeric but are not stored below.
-                    newNumber = CInt(NumHold(1).Trim)
+                    ' values outside 1 to 20 pass IsNumeric but are not stored below; one too
+                    ' large for an Integer counts as 0.
+                    newNumber = If(Math.Abs(CDbl(NumHold(1).Trim)) < Integer.MaxValue, CInt(NumHold(1).Trim), 0)
                     ' Drops nine characters, the length of "ESP from ", so a line starting with
                     ' that prefix leaves just the sender's name.
                     value = NumHold(0).Substring(9)

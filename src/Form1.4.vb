@@ -65,8 +65,9 @@ Partial Public Class Form1
                 Dim i As String = RichTextBox1.Lines(s)
                 Dim result() As String = i.Split(New Char() {":"c})
                 If IsNumeric(result(1).Trim) Then
-                    Dim aNumber As Integer = CInt(result(1).Trim)
-                    ' Only the text after the first colon is read as the number. Substring(9)
+                    Dim aNumber As Integer = If(Math.Abs(CDbl(result(1).Trim)) < Integer.MaxValue, CInt(result(1).Trim), 0)
+                    ' Only the text after the first colon is read as the number, and one too large
+                    ' for an Integer counts as 0, out of range. Substring(9)
                     ' drops the nine-character "ESP from " prefix and leaves the sender's name.
                     Dim aName As String = result(0).Substring(9)
                     Dim myitem As ListViewItem = If(ListView1.Items.Count = 0, Nothing, ListView1.FindItemWithText(aName, False, 0, False))
@@ -394,7 +395,7 @@ Partial Public Class Form1
             Try
                 Dim file As System.IO.StreamReader
 
-                file = New System.IO.StreamReader(Application.StartupPath & "\21.lbu")
+                file = New System.IO.StreamReader("21.lbu")
                 Dim SR As String = ""
                 Dim SU As String = ""
                 Dim users() As String
@@ -589,9 +590,11 @@ Partial Public Class Form1
                 sort_order = System.Windows.Forms.SortOrder.Ascending
             End If
 
-            ' Remove the old sort indicator.
-            m_SortingColumn.Text = _
-                m_SortingColumn.Text.Substring(2)
+            ' Remove the old sort indicator, unless a new header text has replaced it.
+            If m_SortingColumn.Text.StartsWith("> ") Or m_SortingColumn.Text.StartsWith("< ") Then
+                m_SortingColumn.Text = _
+                    m_SortingColumn.Text.Substring(2)
+            End If
         End If
 
         ' Display the new sort order.

@@ -58,8 +58,8 @@ Partial Public Class Form1
                 ' Sorting and then reversing puts the highest score first.
                 list3.Sort()
                 list3.Reverse()
-                ' Last3 starts at 0, so the first score that differs from 0 opens rank 1.
-                Dim Last3 As Integer = 0
+                ' Last3 starts below any score, so the first score, even 0, opens rank 1.
+                Dim Last3 As Integer = -1
                 Dim i3 As Integer = 0
 
                 Dim namelist3 As New List(Of String)
@@ -150,7 +150,7 @@ Partial Public Class Form1
 
                 list4.Sort()
                 list4.Reverse()
-                Dim Last4 As Integer = 0
+                Dim Last4 As Integer = -1
                 Dim i4 As Integer = 0
 
                 Dim namelist4 As New List(Of String)
@@ -240,7 +240,7 @@ Partial Public Class Form1
 
                 list5.Sort()
                 list5.Reverse()
-                Dim Last5 As Integer = 0
+                Dim Last5 As Integer = -1
                 Dim i5 As Integer = 0
 
                 Dim namelist5 As New List(Of String)
@@ -328,7 +328,7 @@ Partial Public Class Form1
 
                 list2.Sort()
                 list2.Reverse()
-                Dim Last2 As Integer = 0
+                Dim Last2 As Integer = -1
                 Dim i2 As Integer = 0
                 Dim namelist2 As New List(Of String)
                 For j = 0 To list2.Count - 1
@@ -408,7 +408,7 @@ Partial Public Class Form1
 
                 list1.Sort()
                 list1.Reverse()
-                Dim Last1 As Integer = 0
+                Dim Last1 As Integer = -1
                 Dim i1 As Integer = 0
                 Dim namelist1 As New List(Of String)
                 For j = 0 To list1.Count - 1

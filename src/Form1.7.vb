@@ -57,7 +57,7 @@ Partial Public Class Form1
                     ' 21, 21, 18, 15.
                     list.Sort()
                     list.Reverse()
-                    Dim t As Integer = 0
+                    Dim t As Integer = -1
                     Dim count As Integer = 0
                     Dim TopItems As New List(Of String)
                     For i As Integer = 0 To list.Count - 1
@@ -135,7 +135,7 @@ Partial Public Class Form1
                     Next
                     list.Sort()
                     list.Reverse()
-                    Dim t As Integer = 0
+                    Dim t As Integer = -1
                     Dim count As Integer = 0
                     Dim TopItems As New List(Of String)
                     For i As Integer = 0 To list.Count - 1
@@ -202,7 +202,7 @@ Partial Public Class Form1
                     Next
                     list.Sort()
                     list.Reverse()
-                    Dim t As Integer = 0
+                    Dim t As Integer = -1
                     Dim count As Integer = 0
                     Dim TopItems As New List(Of String)
                     For i As Integer = 0 To list.Count - 1
@@ -275,7 +275,7 @@ Partial Public Class Form1
                     Next
                     list.Sort()
                     list.Reverse()
-                    Dim t As Integer = 0
+                    Dim t As Integer = -1
                     Dim count As Integer = 0
                     Dim TopItems As New List(Of String)
                     For i As Integer = 0 To list.Count - 1
@@ -339,7 +339,7 @@ Partial Public Class Form1
                     Next
                     list.Sort()
                     list.Reverse()
-                    Dim t As Integer = 0
+                    Dim t As Integer = -1
                     Dim count As Integer = 0
                     Dim TopItems As New List(Of String)
                     For i As Integer = 0 To list.Count - 1
@@ -410,7 +410,7 @@ Partial Public Class Form1
 
 #Region " Recover Game "
     ''' <summary>
-    ''' Rebuilds an interrupted game from 21.lbu in the startup folder. It also restores round,
+    ''' Rebuilds an interrupted game from 21.lbu in the working folder. It also restores round,
     ''' jackpot, donators and DP winners from settings.
     ''' </summary>
     Private Sub RecoverToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecoverToolStripMenuItem.Click
@@ -423,33 +423,33 @@ Partial Public Class Form1
         ' Cleared first, so a failed read leaves only the lines read before the error.
         ListView1.Items.Clear()
         Try
-            Dim fs As New IO.StreamReader(Application.StartupPath & "\21.lbu")
-            Dim line As String = ""
-            Dim line2 As String = ""
-            While fs.Peek <> -1
-                line = fs.ReadLine
-                line2 = line
+            Using fs As New IO.StreamReader("21.lbu")
+                Dim line As String = ""
+                Dim line2 As String = ""
+                While fs.Peek <> -1
+                    line = fs.ReadLine
+                    line2 = line
 
-                Dim lvi As New ListViewItem()
-                ' Each line must hold at least four "|"-separated fields: the name, two columns,
-                ' then the score. A shorter line throws, and reading stops at the Catch.
-                Dim s() As String = line2.Split("|")
-                lvi.Text = s(0).ToString
-                ListView1.Items.Add(lvi)
-                lvi.SubItems.Add(s(1).ToString)
-                lvi.SubItems.Add(s(2).ToString)
-                lvi.SubItems.Add(s(3).ToString)
+                    Dim lvi As New ListViewItem()
+                    ' Each line must hold at least four "|"-separated fields: the name, two columns,
+                    ' then the score. A shorter line throws, and reading stops at the Catch.
+                    Dim s() As String = line2.Split("|")
+                    lvi.Text = s(0).ToString
+                    ListView1.Items.Add(lvi)
+                    lvi.SubItems.Add(s(1).ToString)
+                    lvi.SubItems.Add(s(2).ToString)
+                    lvi.SubItems.Add(s(3).ToString)
 
 
-            End While
+                End While
 
-            fs.Close()
+            End Using
         Catch ex As Exception
             MessageBox.Show("Error reading file." & ex.Message)
+            Exit Sub
         End Try
 
-        ' These steps run even when reading the file failed, so the buttons are enabled with
-        ' whatever rows were loaded.
+        ' These steps run only when the whole file was read.
         btnStartGame.Enabled = False
         RecoverToolStripMenuItem.Enabled = False
         btnNextRound.Enabled = True
@@ -486,8 +486,8 @@ Partial Public Class Form1
 
 #Region " AddMonthlyScores "
     ''' <summary>
-    ''' Rebuilds dicPlayer from Monthly.txt, resolved against the current working directory, not the
-    ''' startup folder used for 21.lbu. Each non-blank line is "name|total". If the file is missing,
+    ''' Rebuilds dicPlayer from Monthly.txt, resolved against the current working directory, as
+    ''' 21.lbu is. Each non-blank line is "name|total". If the file is missing,
     ''' the dictionary is left empty.
     ''' </summary>
     Private Sub LoadData()
@@ -495,22 +495,22 @@ Partial Public Class Form1
         dicPlayer.Clear()
         If IO.File.Exists("Monthly.txt") Then
             Dim data() As String
-            Dim Stream As New IO.StreamReader("Monthly.txt")
+            Using Stream As New IO.StreamReader("Monthly.txt")
 
-            Dim sT As String = ""
-            sT = Stream.ReadLine
-            While sT IsNot Nothing
-                If sT = "" Then
-
-                Else
-                    data = sT.Split("|")
-                    ' A name appearing twice in the file makes Add throw. A total that is not
-                    ' numeric fails the implicit Integer conversion.
-                    dicPlayer.Add(data(0), data(1))
-                End If
+                Dim sT As String = ""
                 sT = Stream.ReadLine
-            End While
-            Stream.Close()
+                While sT IsNot Nothing
+                    If sT = "" Then
+
+                    Else
+                        data = sT.Split("|")
+                        ' A name appearing twice in the file makes Add throw. A total that is not
+                        ' numeric fails the implicit Integer conversion.
+                        dicPlayer.Add(data(0), data(1))
+                    End If
+                    sT = Stream.ReadLine
+                End While
+            End Using
         End If
     End Sub
     ''' <summary>

@@ -77,7 +77,7 @@ Public Class Form5
         End If
     End Sub
 
-    Private Sub btnAddToJackpot_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnAddToJackpot.MouseClick
+    Private Sub btnAddToJackpot_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAddToJackpot.Click
         If TextBoxAvieName.Text = "" Then
             TextBoxAvieName.Text = "Host"
         End If

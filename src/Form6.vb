@@ -187,7 +187,8 @@ Public Class Form6
                 If Form1.RichTextBox1.Lines(lnPtr).Contains("ESP from") Then
                     NumArray = Form1.RichTextBox1.Lines(lnPtr).Split(":")
                     If IsNumeric(NumArray(1).Trim) = True Then
-                        num = CInt(NumArray(1).Trim)
+                        ' A number too large for an Integer counts as 0, out of range.
+                        num = If(Math.Abs(CDbl(NumArray(1).Trim)) < Integer.MaxValue, CInt(NumArray(1).Trim), 0)
                         ' Substring(9) drops the first nine characters, which is the length of
                         ' "ESP from ", so the name is found only when the line begins with that
                         ' prefix.
@@ -234,8 +235,11 @@ Public Class Form6
 
     Private Sub btnReset_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnReset.MouseClick
         ' Rebuilding the controls and running Load again clears all rows and guesses and restores
-        ' the saved window position.
+        ' the saved window position. The old controls and components are disposed.
+        Dim oldControls = Me.Controls.Cast(Of Control)().ToArray()
         Me.Controls.Clear()
+        Array.ForEach(oldControls, Sub(c) c.Dispose())
+        components.Dispose()
         Me.InitializeComponent()
         Form6_Load(Me, Nothing)
         Me.btnStart.Enabled = True

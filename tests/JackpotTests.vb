@@ -19,13 +19,13 @@ Public Class JackpotTests
                 Click(jackpot.btnGetTokens)
                 Assert.Equal(100D, jackpot.NumericUpDownAmountDonated.Value)
                 Assert.Equal("Ann Lee", jackpot.TextBoxAvieName.Text)
-                Click(jackpot.btnAddToJackpot)
+                jackpot.btnAddToJackpot.PerformClick()
                 jackpot.NumericUpDownAmountDonated.Value = 50
                 jackpot.TextBoxAvieName.Text = "Bob"
-                Click(jackpot.btnAddToJackpot)
+                jackpot.btnAddToJackpot.PerformClick()
                 jackpot.NumericUpDownAmountDonated.Value = -30
                 jackpot.TextBoxAvieName.Text = "Ann Lee"
-                Click(jackpot.btnAddToJackpot)
+                jackpot.btnAddToJackpot.PerformClick()
                 Assert.Equal({"Host: Ann Lee donates 100 tokens to the Jackpot.", "Host: Jackpot is now 100 tokens.",
                               "Host: Bob donates 50 tokens to the Jackpot.", "Host: Jackpot is now 150 tokens.",
                               "Host: Ann Lee removes -30 tokens from the Jackpot.", "Host: Jackpot is now 120 tokens."}, Said())
@@ -46,13 +46,13 @@ Public Class JackpotTests
         Run(Sub()
                 Dim jackpot = OpenJackpot()
                 jackpot.NumericUpDownAmountDonated.Value = 1
-                Click(jackpot.btnAddToJackpot)
+                jackpot.btnAddToJackpot.PerformClick()
                 jackpot.NumericUpDownAmountDonated.Value = 0
                 jackpot.TextBoxAvieName.Text = "Bob"
-                Click(jackpot.btnAddToJackpot)
+                jackpot.btnAddToJackpot.PerformClick()
                 jackpot.NumericUpDownAmountDonated.Value = -1
                 jackpot.TextBoxAvieName.Text = "Host"
-                Click(jackpot.btnAddToJackpot)
+                jackpot.btnAddToJackpot.PerformClick()
                 Click(jackpot.btnListDonators)
                 Assert.Equal({"Host: Host donates 1 token to the Jackpot.", "Host: Jackpot is now 1 token.",
                               "Host: Jackpot is now 1 token.",

@@ -45,10 +45,10 @@ Public Class RoundTests
         Run(Sub()
                 Play("ESP from Old: 5")
                 Dim main = PlayRound(MainWindow(), "ESP from Bob: 7", "ESP from Ann Lee: 12", "ESP from Cy: hello", "Eve: 4",
-                                     "ESP from Bob: 9", "ESP from Dee: 25", "ESP from Ann Lee: 0", "ESP from Ann: 3")
-                Dim expected = {"Ann|3|0|0", "Ann Lee|12|0|0", "Bob|9|0|0", "Dee||0|0"}
+                                     "ESP from Bob: 9", "ESP from Dee: 25", "ESP from Ann Lee: 0", "ESP from Ann: 3", "ESP from Eve: 99999999999")
+                Dim expected = {"Ann|3|0|0", "Ann Lee|12|0|0", "Bob|9|0|0", "Dee||0|0", "Eve||0|0"}
                 Assert.Equal(expected, Rows(main.ListView1))
-                Assert.Equal("Players 4", main.ListView1.Columns(0).Text)
+                Assert.Equal("Players 5", main.ListView1.Columns(0).Text)
                 Assert.Equal(expected.Select(Function(row) row & "|"), File.ReadAllLines("21.lbu"))
             End Sub)
     End Sub
@@ -125,9 +125,9 @@ Public Class RoundTests
     Public Sub NumbersSentAfterGetNumbersCountForTheSenderAlone()
         Run(Sub()
                 Dim main = PlayRound(MainWindow(), "ESP from Ann Lee: 12")
-                Play("ESP from Ann: 3", "ESP from Ann Lee: 30")
+                Play("ESP from Ann: 3", "ESP from Ann Lee: 30", "ESP from Bo: 99999999999")
                 Click(main.btnSayMissing)
-                Assert.Equal({"Ann|3|0|0", "Ann Lee|12|0|0"}, Rows(main.ListView1))
+                Assert.Equal({"Ann|3|0|0", "Ann Lee|12|0|0", "Bo||0|0"}, Rows(main.ListView1))
             End Sub)
     End Sub
 

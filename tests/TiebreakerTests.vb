@@ -59,7 +59,7 @@ Public Class TiebreakerTests
                 Dim tiebreaker = OpenTiebreaker(main)
                 Click(tiebreaker.btnStart)
                 Said()
-                Play("ESP from Bob: 150", "ESP from Cy: 0", "ESP from Dee: 50", "ESP from Bo: 45", "ESP from Cy: 60")
+                Play("ESP from Bob: 150", "ESP from Bob: 99999999999", "ESP from Cy: 0", "ESP from Dee: 50", "ESP from Bo: 45", "ESP from Cy: 60")
                 Click(tiebreaker.btnGetNumber)
                 Play("ESP from Cy: 60", "ESP from Bob: nine")
                 Click(tiebreaker.btnGetNumber)
