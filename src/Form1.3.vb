@@ -566,7 +566,7 @@ Partial Public Class Form1
                     ' CInt rounds numeric text that is not whole, so "7.6" counts as 8. Whole
                     ' values outside 1 to 20 pass IsNumeric but are not stored below; one too
                     ' large for an Integer counts as 0.
-                    newNumber = If(Math.Abs(CDbl(NumHold(1).Trim)) < Integer.MaxValue, CInt(NumHold(1).Trim), 0)
+                    newNumber = EspNumber(NumHold(1).Trim)
                     ' Drops nine characters, the length of "ESP from ", so a line starting with
                     ' that prefix leaves just the sender's name.
                     value = NumHold(0).Substring(9)

@@ -65,7 +65,7 @@ Partial Public Class Form1
                 Dim i As String = RichTextBox1.Lines(s)
                 Dim result() As String = i.Split(New Char() {":"c})
                 If IsNumeric(result(1).Trim) Then
-                    Dim aNumber As Integer = If(Math.Abs(CDbl(result(1).Trim)) < Integer.MaxValue, CInt(result(1).Trim), 0)
+                    Dim aNumber As Integer = EspNumber(result(1).Trim)
                     ' Only the text after the first colon is read as the number, and one too large
                     ' for an Integer counts as 0, out of range. Substring(9)
                     ' drops the nine-character "ESP from " prefix and leaves the sender's name.

@@ -188,7 +188,7 @@ Public Class Form6
                     NumArray = Form1.RichTextBox1.Lines(lnPtr).Split(":")
                     If IsNumeric(NumArray(1).Trim) = True Then
                         ' A number too large for an Integer counts as 0, out of range.
-                        num = If(Math.Abs(CDbl(NumArray(1).Trim)) < Integer.MaxValue, CInt(NumArray(1).Trim), 0)
+                        num = EspNumber(NumArray(1).Trim)
                         ' Substring(9) drops the first nine characters, which is the length of
                         ' "ESP from ", so the name is found only when the line begins with that
                         ' prefix.

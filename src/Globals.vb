@@ -4,7 +4,8 @@ Imports System.Runtime.InteropServices
 '*****************************************************************************************
 '               Globals - Shared by all forms
 '               Game settings in use, jackpot donators, macros, the wait between
-'               lines and the Dapi calls of the jackpot, settings and tiebreaker forms
+'               lines, the Dapi calls of the jackpot, settings and tiebreaker forms and
+'               the reading of a number sent by ESP
 '*****************************************************************************************
 Module Globals
 
@@ -37,5 +38,13 @@ Module Globals
             Thread.Sleep(10)
         Loop
     End Sub
+
+    '*****************************************************************************************
+    '               EspNumber - The number a player sent by ESP, rounded as CInt does
+    '               One too large for an Integer counts as 0, which no round takes
+    '*****************************************************************************************
+    Public Function EspNumber(ByVal text As String) As Integer
+        Return If(Math.Abs(CDbl(text)) < Integer.MaxValue, CInt(text), 0)
+    End Function
 
 End Module
