@@ -38,9 +38,8 @@ Partial Public Class Form1
         TalkDelay = My.Settings.TalkDelay
 
         Dim x As Integer
-        Dim mystring As Object = New String(Chr(0), 32678)
-        Dim Buf = CType(mystring, String)
-        RichTextBox1.Text = DapiGetText(Buf, Len(mystring), 5000)
+        Dim Buf As String = New String(Chr(0), 32678)
+        RichTextBox1.Text = DapiGetText(Buf, Len(Buf), 5000)
 
         For k As Integer = 0 To ListView1.Items.Count - 1
             Dim item As ListViewItem = ListView1.Items(k)
@@ -99,14 +98,10 @@ Partial Public Class Form1
             ' Rewrites 21.lbu in the working directory each time. There is one line per player,
             ' "name|number|round|total|", in the current list order.
             Dim SW As StreamWriter = File.CreateText("21.lbu")
-            Dim SR As String = ""
-            Dim SU As String = ""
             Dim line As ListViewItem
             For i = 0 To ListView1.Items.Count - 1
                 line = ListView1.Items(i)
-                SR = line.SubItems(0).Text & "|" & line.SubItems(1).Text & "|" & line.SubItems(2).Text & "|" & line.SubItems(3).Text & "|"
-                SU = SR
-                SW.WriteLine(SU)
+                SW.WriteLine(line.SubItems(0).Text & "|" & line.SubItems(1).Text & "|" & line.SubItems(2).Text & "|" & line.SubItems(3).Text & "|")
             Next
             SW.Close()
         Catch err As Exception
@@ -258,15 +253,11 @@ Partial Public Class Form1
 
         Try
             Dim SW As StreamWriter = File.CreateText("21.lbu")
-            Dim SR As String = ""
-            Dim SU As String = ""
             Dim line As ListViewItem
 
             For i = 0 To ListView1.Items.Count - 1
                 line = ListView1.Items(i)
-                SR = line.SubItems(0).Text & "|" & line.SubItems(1).Text & "|" & line.SubItems(2).Text & "|" & line.SubItems(3).Text & "|"
-                SU = SR
-                SW.WriteLine(SU)
+                SW.WriteLine(line.SubItems(0).Text & "|" & line.SubItems(1).Text & "|" & line.SubItems(2).Text & "|" & line.SubItems(3).Text & "|")
             Next
             SW.Close()
         Catch err As Exception
@@ -318,7 +309,7 @@ Partial Public Class Form1
                 winner = names(player)
 
                 users = winner.Split("|")
-                User = users(0).Substring(0)
+                User = users(0)
 
                 list.Add(winner)
                 ' The winners are saved after every draw, so they persist to the next run.
@@ -396,18 +387,14 @@ Partial Public Class Form1
                 Dim file As System.IO.StreamReader
 
                 file = New System.IO.StreamReader("21.lbu")
-                Dim SR As String = ""
-                Dim SU As String = ""
                 Dim users() As String
                 Dim name As String
 
                 ' Peek returns -1 at the end of the file. Only the first field of each saved line,
                 ' the name, is spoken.
                 Do While file.Peek <> -1
-                    SR = file.ReadLine()
-                    SU = SR
-                    users = SU.Split("|")
-                    name = users(0).ToString
+                    users = file.ReadLine().Split("|")
+                    name = users(0)
                     DapiSpeak(name, 5000)
                     Delay(TalkDelay)
                 Loop

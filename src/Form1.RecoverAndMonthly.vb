@@ -425,20 +425,18 @@ Partial Public Class Form1
         Try
             Using fs As New IO.StreamReader("21.lbu")
                 Dim line As String = ""
-                Dim line2 As String = ""
                 While fs.Peek <> -1
                     line = fs.ReadLine
-                    line2 = line
 
                     Dim lvi As New ListViewItem()
                     ' Each line must hold at least four "|"-separated fields: the name, two columns,
                     ' then the score. A shorter line throws, and reading stops at the Catch.
-                    Dim s() As String = line2.Split("|")
-                    lvi.Text = s(0).ToString
+                    Dim s() As String = line.Split("|")
+                    lvi.Text = s(0)
                     ListView1.Items.Add(lvi)
-                    lvi.SubItems.Add(s(1).ToString)
-                    lvi.SubItems.Add(s(2).ToString)
-                    lvi.SubItems.Add(s(3).ToString)
+                    lvi.SubItems.Add(s(1))
+                    lvi.SubItems.Add(s(2))
+                    lvi.SubItems.Add(s(3))
 
 
                 End While

@@ -28,13 +28,9 @@ Partial Public Class Form1
             ' Overwrites 21.lbu in the current directory; each line holds four columns each
             ' followed by "|", e.g. "a|b|c|17|".
             s_file = File.CreateText("21.lbu")
-            Dim list As String = ""
-            Dim sw As String = ""
             For num As Integer = 0 To ListView1.Items.Count - 1
                 Dim itemz As ListViewItem = ListView1.Items(num)
-                list = itemz.SubItems(0).Text & "|" & itemz.SubItems(1).Text & "|" & itemz.SubItems(2).Text & "|" & itemz.SubItems(3).Text & "|"
-                sw = list
-                s_file.WriteLine(sw)
+                s_file.WriteLine(itemz.SubItems(0).Text & "|" & itemz.SubItems(1).Text & "|" & itemz.SubItems(2).Text & "|" & itemz.SubItems(3).Text & "|")
             Next
             s_file.Close()
         Catch exc As Exception

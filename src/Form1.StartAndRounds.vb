@@ -223,7 +223,6 @@ Partial Public Class Form1
         Dim found As Integer
         Dim hostFound As Boolean
         Dim hostName As String
-        Dim name2 As String
 
         ' Delays are re-read from settings on each action, so changes in the settings form apply
         ' without a restart.
@@ -292,20 +291,15 @@ Partial Public Class Form1
             If found <> -1 Then
                 lines = temp.Split(":")
                 ' The host name is everything before the first colon of the greeting line.
-                hostName = lines(0).Substring(0)
-                hostFound = False
-                name2 = hostName
-                My.Settings.HostName = name2
+                hostName = lines(0)
+                My.Settings.HostName = hostName
                 My.Settings.Save()
-                Message = "Your Host is " & name2
+                Message = "Your Host is " & hostName
                 DapiSpeak(Message, 5000)
                 Delay(TalkDelay)
-                ' The test is always true because name2 was just copied from hostName, so only the
-                ' newest greeting line is used.
-                If hostName = name2 Then
-                    hostFound = True
-                    Exit For
-                End If
+                ' Only the newest greeting line is used.
+                hostFound = True
+                Exit For
 
             End If
         Next
@@ -511,7 +505,6 @@ Partial Public Class Form1
         Dim NumHold() As String
         Dim center As String
         Dim item As ListViewItem
-        Dim keys As String
         Dim value As String
         Dim newNumber As Integer
         Dim item2 As ListViewItem
@@ -626,24 +619,9 @@ Partial Public Class Form1
             ' Recreated on every Get Numbers, in the working directory, replacing the previous
             ' backup.
             Dim fileWriter As StreamWriter = File.CreateText("21.lbu")
-            Dim writeLine As String
-            Dim outLine As String
-            Dim key As String
-            Dim allScores As String
-
-            writeLine = ""
-            outLine = ""
             For Start = 0 To ListView1.Items.Count - 1
                 item = ListView1.Items.Item(Start)
-                keys = item.SubItems(0).Text
-                value = item.SubItems(1).Text
-                key = item.SubItems(2).Text
-                allScores = item.SubItems(3).Text
-                'Write to line and then well to disk
-                writeLine = keys & "|" & value & "|" & key & "|" & allScores & "|"
-                'Set true string equal to write
-                outLine = writeLine
-                fileWriter.WriteLine(outLine)
+                fileWriter.WriteLine(item.SubItems(0).Text & "|" & item.SubItems(1).Text & "|" & item.SubItems(2).Text & "|" & item.SubItems(3).Text & "|")
 
             Next
             fileWriter.Close()

@@ -99,10 +99,9 @@ Partial Public Class Form1
                         Dim speak4 = line & "  tie"
                         DapiSpeak(speak4, 5000)
                         Delay(TalkDelay)
-                        Dim partition As String() = line.Split("=")
                         ' A tied player is added with name, score and a third column that starts
                         ' at 0.
-                        Form6.ListViewTiebreaker.Items.Add(New ListViewItem(New String(2) {Trim(partition(0)), CInt(Trim(partition(1))), 0}))
+                        Form6.ListViewTiebreaker.Items.Add(New ListViewItem(New String(2) {Trim(part(0)), CInt(Trim(part(1))), 0}))
 
                     Else
                         DapiSpeak(line, 5000)
@@ -188,8 +187,7 @@ Partial Public Class Form1
                         Dim speak4 = line & "  tie"
                         DapiSpeak(speak4, 5000)
                         Delay(TalkDelay)
-                        Dim partition As String() = line.Split("=")
-                        Form6.ListViewTiebreaker.Items.Add(New ListViewItem(New String(2) {Trim(partition(0)), CInt(Trim(partition(1))), 0}))
+                        Form6.ListViewTiebreaker.Items.Add(New ListViewItem(New String(2) {Trim(part(0)), CInt(Trim(part(1))), 0}))
 
                     Else
                         DapiSpeak(line, 5000)
@@ -280,8 +278,7 @@ Partial Public Class Form1
                         Dim speak4 = line & "  tie"
                         DapiSpeak(speak4, 5000)
                         Delay(TalkDelay)
-                        Dim partition As String() = line.Split("=")
-                        Form6.ListViewTiebreaker.Items.Add(New ListViewItem(New String(2) {Trim(partition(0)), CInt(Trim(partition(1))), 0}))
+                        Form6.ListViewTiebreaker.Items.Add(New ListViewItem(New String(2) {Trim(part(0)), CInt(Trim(part(1))), 0}))
 
                     Else
                         DapiSpeak(line, 5000)
@@ -361,8 +358,7 @@ Partial Public Class Form1
                     If rank22 > 1 Then
                         DapiSpeak(line & "  tie", 5000)
                         Delay(TalkDelay)
-                        Dim partition As String() = line.Split("=")
-                        Form6.ListViewTiebreaker.Items.Add(New ListViewItem(New String(2) {Trim(partition(0)), CInt(Trim(partition(1))), 0}))
+                        Form6.ListViewTiebreaker.Items.Add(New ListViewItem(New String(2) {Trim(part(0)), CInt(Trim(part(1))), 0}))
                     Else
                         DapiSpeak(line, 5000)
                         Delay(TalkDelay)
@@ -435,8 +431,7 @@ Partial Public Class Form1
                         Dim speak4 = line & "  tie"
                         DapiSpeak(speak4, 5000)
                         Delay(TalkDelay)
-                        Dim partition As String() = line.Split("=")
-                        Form6.ListViewTiebreaker.Items.Add(New ListViewItem(New String(2) {Trim(partition(0)), CInt(Trim(partition(1))), 0}))
+                        Form6.ListViewTiebreaker.Items.Add(New ListViewItem(New String(2) {Trim(part(0)), CInt(Trim(part(1))), 0}))
                     Else
                         DapiSpeak(line, 5000)
                         Delay(TalkDelay)

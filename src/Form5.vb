@@ -13,8 +13,8 @@ Public Class Form5
     Private Sub btnGetTokens_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnGetTokens.MouseClick
         ' The buffer length is passed with the buffer, so the text read back is capped at that
         ' size.
-        Dim receivedText As Object = New [String](ChrW(0), 32678)
-        RichTextBoxJackpot.Text = DapiGetText((CType(receivedText, [String])), Len(receivedText), 5000)
+        Dim receivedText As String = New String(ChrW(0), 32678)
+        RichTextBoxJackpot.Text = DapiGetText(receivedText, Len(receivedText), 5000)
 
         ' Walks the chat lines from last to first, so the most recent gift is the one picked up;
         ' Exit For stops at the first match.
@@ -66,8 +66,8 @@ Public Class Form5
             ' Sorts in place, so the stored list order changes too. Each donation adds the name
             ' again, so repeat donors are spoken once per donation.
             listDonators.Sort()
-            For Each s As Object In listDonators
-                strToSay = CType(s, String)
+            For Each s As String In listDonators
+                strToSay = s
                 DapiSpeak(strToSay, 5000)
 
                 Delay(TalkDelay)

@@ -148,7 +148,7 @@ Public Class Form6
         btnDrawNumber.Enabled = True
         btnDrawNumber.Select()
 
-        Dim DapiBuffer As Object = New String(vbNullChar, 32678)
+        Dim DapiBuffer As String = New String(vbNullChar, 32678)
         Form1.RichTextBox1.Text = DapiGetText(DapiBuffer, Len(DapiBuffer), 5000)
 
         LinesTotal = Form1.RichTextBox1.Lines.Count()
