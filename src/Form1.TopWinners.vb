@@ -22,37 +22,36 @@ Partial Public Class Form1
         If ListView1.Items.Count = 0 Then
             Dim message As String = "No players in the list!"
             Dim title As String = "Players not found!"
-            Dim result3 As DialogResult = MessageBox.Show(message, title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Dim result As DialogResult = MessageBox.Show(message, title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return
         End If
 
         ' Only the values 1 to 5 have a branch, so any other setting announces nothing.
         If My.Settings.TopNumPlayers = 3 Then
             Dim list3 As New ArrayList
-            Dim index33, rank33 As Integer
+            Dim count33, tied33 As Integer
             ' This line is spoken before the Try, so it is heard even when reading the scores
             ' fails.
-            Dim speak32 As String = "The Top " & My.Settings.TopNumPlayers & " Winners are... "
-            DapiSpeak(speak32, 5000)
+            DapiSpeak("The Top " & My.Settings.TopNumPlayers & " Winners are... ", 5000)
             Delay(TalkDelay)
             Try
-                Dim vote_list33 As New ListView()
+                Dim clones33 As New ListView()
                 ' Maps each score to the number of players who hold it. A count above 1 marks a
                 ' tie when the names are announced.
-                Dim emp33 As New Dictionary(Of Integer, Integer)
+                Dim scoreCounts33 As New Dictionary(Of Integer, Integer)
                 For Each listItem33 As ListViewItem In ListView1.Items
                     ' Scores are stored as Integer so the sort below is numeric. As text, "9"
                     ' would sort above "10".
                     list3.Add(CInt(listItem33.SubItems(3).Text))
                     ' Each clone is removed from this list as it is matched below, while ListView1
                     ' keeps its own items.
-                    vote_list33.Items.Add(listItem33.Clone) 'make a copy of each to avoid adding the same one to both lists
-                    If emp33.ContainsKey(CInt(listItem33.SubItems(3).Text)) Then
-                        index33 = emp33(CInt(listItem33.SubItems(3).Text))
-                        index33 = index33 + 1
-                        emp33(CInt(listItem33.SubItems(3).Text)) = index33
+                    clones33.Items.Add(listItem33.Clone) 'make a copy of each to avoid adding the same one to both lists
+                    If scoreCounts33.ContainsKey(CInt(listItem33.SubItems(3).Text)) Then
+                        count33 = scoreCounts33(CInt(listItem33.SubItems(3).Text))
+                        count33 = count33 + 1
+                        scoreCounts33(CInt(listItem33.SubItems(3).Text)) = count33
                     Else
-                        emp33.Add(CInt(listItem33.SubItems(3).Text), 1)
+                        scoreCounts33.Add(CInt(listItem33.SubItems(3).Text), 1)
                     End If
                 Next
                 ' Sorting and then reversing puts the highest score first.
@@ -67,8 +66,8 @@ Partial Public Class Form1
                     ' The lookup is by points, and each copy found is removed on the next line.
                     ' Players who share a score are therefore taken one after another, and the
                     ' same item is not returned twice.
-                    Dim lsitem231 As ListViewItem = vote_list33.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list3.Item(j)))
-                    vote_list33.Items.RemoveAt(lsitem231.Index)
+                    Dim playerItem3 As ListViewItem = clones33.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list3.Item(j)))
+                    clones33.Items.RemoveAt(playerItem3.Index)
                     ' i3 is a dense rank that rises only when the score changes. Scores 50, 50,
                     ' 40, 30 give ranks 1, 1, 2, 3, so both 50s share first place and a top three
                     ' still reaches the 30.
@@ -79,13 +78,13 @@ Partial Public Class Form1
                     ' Every player whose dense rank falls within the top three is kept, so more
                     ' than three names are announced when scores tie.
                     If i3 = 1 Then
-                        namelist3.Add(lsitem231.SubItems(0).Text & " = " & lsitem231.SubItems(3).Text)
+                        namelist3.Add(playerItem3.SubItems(0).Text & " = " & playerItem3.SubItems(3).Text)
                     End If
                     If i3 = 2 Then
-                        namelist3.Add(lsitem231.SubItems(0).Text & " = " & lsitem231.SubItems(3).Text)
+                        namelist3.Add(playerItem3.SubItems(0).Text & " = " & playerItem3.SubItems(3).Text)
                     End If
                     If i3 = 3 Then
-                        namelist3.Add(lsitem231.SubItems(0).Text & " = " & lsitem231.SubItems(3).Text)
+                        namelist3.Add(playerItem3.SubItems(0).Text & " = " & playerItem3.SubItems(3).Text)
                     End If
                 Next
                 For Each line As String In namelist3
@@ -94,10 +93,9 @@ Partial Public Class Form1
                     Dim part As String() = line.Split("=")
                     ' The key is always present, because every score on the list was counted in
                     ' the first pass.
-                    rank33 = emp33(CInt(part(1).Trim))
-                    If rank33 > 1 Then
-                        Dim speak4 = line & "  tie"
-                        DapiSpeak(speak4, 5000)
+                    tied33 = scoreCounts33(CInt(part(1).Trim))
+                    If tied33 > 1 Then
+                        DapiSpeak(line & "  tie", 5000)
                         Delay(TalkDelay)
                         ' A tied player is added with name, score and a third column that starts
                         ' at 0.
@@ -109,8 +107,7 @@ Partial Public Class Form1
                     End If
                 Next
 
-                Dim speak3 As String = "* End of List *"
-                DapiSpeak(speak3, 5000)
+                DapiSpeak("* End of List *", 5000)
                 ' The header shows the current number of rows on the tiebreaker list.
                 Form6.ListViewTiebreaker.Columns.Item(0).Text = "Players " & Form6.ListViewTiebreaker.Items.Count
 
@@ -123,26 +120,25 @@ Partial Public Class Form1
 
         If My.Settings.TopNumPlayers = 4 Then
             Dim list4 As New ArrayList
-            Dim index44, rank44 As Integer
-            Dim speak51 As String = "The Top " & My.Settings.TopNumPlayers & " Winners are... "
-            DapiSpeak(speak51, 5000)
+            Dim count44, tied44 As Integer
+            DapiSpeak("The Top " & My.Settings.TopNumPlayers & " Winners are... ", 5000)
             Delay(TalkDelay)
             Try
 
-                Dim vote_list44 As New ListView()
+                Dim clones44 As New ListView()
 
-                Dim emp44 As New Dictionary(Of Integer, Integer)
+                Dim scoreCounts44 As New Dictionary(Of Integer, Integer)
                 For Each listItem44 As ListViewItem In ListView1.Items
                     list4.Add(CInt(listItem44.SubItems(3).Text))
-                    vote_list44.Items.Add(listItem44.Clone) 'make a copy of each to avoid adding the same one to both lists
+                    clones44.Items.Add(listItem44.Clone) 'make a copy of each to avoid adding the same one to both lists
 
-                    If emp44.ContainsKey(CInt(listItem44.SubItems(3).Text)) Then
+                    If scoreCounts44.ContainsKey(CInt(listItem44.SubItems(3).Text)) Then
 
-                        index44 = emp44(CInt(listItem44.SubItems(3).Text))
-                        index44 = index44 + 1
-                        emp44(CInt(listItem44.SubItems(3).Text)) = index44
+                        count44 = scoreCounts44(CInt(listItem44.SubItems(3).Text))
+                        count44 = count44 + 1
+                        scoreCounts44(CInt(listItem44.SubItems(3).Text)) = count44
                     Else
-                        emp44.Add(CInt(listItem44.SubItems(3).Text), 1)
+                        scoreCounts44.Add(CInt(listItem44.SubItems(3).Text), 1)
                     End If
                 Next
 
@@ -156,8 +152,8 @@ Partial Public Class Form1
                 For j = 0 To list4.Count - 1
                     ' Same points lookup as in the top-three branch. Removing the match lets tied
                     ' players be taken in turn.
-                    Dim lsitem232 As ListViewItem = vote_list44.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list4.Item(j)))
-                    vote_list44.Items.RemoveAt(lsitem232.Index)
+                    Dim playerItem4 As ListViewItem = clones44.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list4.Item(j)))
+                    clones44.Items.RemoveAt(playerItem4.Index)
                     ' Dense rank: tied scores share a place, and a top four covers four distinct
                     ' scores.
                     If Last4 <> CInt(list4.Item(j)) Then
@@ -166,26 +162,25 @@ Partial Public Class Form1
                     End If
                     ' Players on any of the first four distinct scores are kept.
                     If i4 = 1 Then
-                        namelist4.Add(lsitem232.SubItems(0).Text & " = " & lsitem232.SubItems(3).Text)
+                        namelist4.Add(playerItem4.SubItems(0).Text & " = " & playerItem4.SubItems(3).Text)
                     End If
                     If i4 = 2 Then
-                        namelist4.Add(lsitem232.SubItems(0).Text & " = " & lsitem232.SubItems(3).Text)
+                        namelist4.Add(playerItem4.SubItems(0).Text & " = " & playerItem4.SubItems(3).Text)
                     End If
                     If i4 = 3 Then
-                        namelist4.Add(lsitem232.SubItems(0).Text & " = " & lsitem232.SubItems(3).Text)
+                        namelist4.Add(playerItem4.SubItems(0).Text & " = " & playerItem4.SubItems(3).Text)
                     End If
                     If i4 = 4 Then
-                        namelist4.Add(lsitem232.SubItems(0).Text & " = " & lsitem232.SubItems(3).Text)
+                        namelist4.Add(playerItem4.SubItems(0).Text & " = " & playerItem4.SubItems(3).Text)
 
                     End If
                 Next
                 For Each line As String In namelist4
                     Dim part As String() = line.Split("=")
                     ' The score after "=" is looked up to see how many players share it.
-                    rank44 = emp44(CInt(part(1).Trim))
-                    If rank44 > 1 Then
-                        Dim speak4 = line & "  tie"
-                        DapiSpeak(speak4, 5000)
+                    tied44 = scoreCounts44(CInt(part(1).Trim))
+                    If tied44 > 1 Then
+                        DapiSpeak(line & "  tie", 5000)
                         Delay(TalkDelay)
                         Form6.ListViewTiebreaker.Items.Add(New ListViewItem(New String(2) {Trim(part(0)), CInt(Trim(part(1))), 0}))
 
@@ -195,13 +190,12 @@ Partial Public Class Form1
                     End If
                 Next
 
-                Dim speak4t As String = "* End of List *"
-                DapiSpeak(speak4t, 5000)
+                DapiSpeak("* End of List *", 5000)
                 Form6.ListViewTiebreaker.Columns.Item(0).Text = "Players " & Form6.ListViewTiebreaker.Items.Count
 
 
-            Catch ex2 As Exception
-                MessageBox.Show("Error reading file." & ex2.Message)
+            Catch ex As Exception
+                MessageBox.Show("Error reading file." & ex.Message)
 
             End Try
 
@@ -209,28 +203,27 @@ Partial Public Class Form1
 
         If My.Settings.TopNumPlayers = 5 Then
             Dim list5 As New ArrayList
-            Dim index55, rank55 As Integer
-            Dim speak52 As String = "The Top " & My.Settings.TopNumPlayers & " Winners are... "
-            DapiSpeak(speak52, 5000)
+            Dim count55, tied55 As Integer
+            DapiSpeak("The Top " & My.Settings.TopNumPlayers & " Winners are... ", 5000)
             Delay(TalkDelay)
             Try
 
-                Dim vote_list55 As New ListView()
+                Dim clones55 As New ListView()
 
-                Dim emp55 As New Dictionary(Of Integer, Integer)
+                Dim scoreCounts55 As New Dictionary(Of Integer, Integer)
                 For Each listItem55 As ListViewItem In ListView1.Items
 
                     list5.Add(CInt(listItem55.SubItems(3).Text))
-                    vote_list55.Items.Add(listItem55.Clone) 'make a copy of each to avoid adding the same one to both lists
+                    clones55.Items.Add(listItem55.Clone) 'make a copy of each to avoid adding the same one to both lists
 
-                    If emp55.ContainsKey(CInt(listItem55.SubItems(3).Text)) Then
+                    If scoreCounts55.ContainsKey(CInt(listItem55.SubItems(3).Text)) Then
 
-                        index55 = emp55(CInt(listItem55.SubItems(3).Text))
-                        index55 = index55 + 1
-                        emp55(CInt(listItem55.SubItems(3).Text)) = index55
+                        count55 = scoreCounts55(CInt(listItem55.SubItems(3).Text))
+                        count55 = count55 + 1
+                        scoreCounts55(CInt(listItem55.SubItems(3).Text)) = count55
 
                     Else
-                        emp55.Add(CInt(listItem55.SubItems(3).Text), 1)
+                        scoreCounts55.Add(CInt(listItem55.SubItems(3).Text), 1)
 
                     End If
                 Next
@@ -244,8 +237,8 @@ Partial Public Class Form1
                 Dim namelist5 As New List(Of String)
                 For j = 0 To list5.Count - 1
                     ' Same points lookup. Removing the match lets tied players be taken in turn.
-                    Dim lsitem235 As ListViewItem = vote_list55.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list5.Item(j)))
-                    vote_list55.Items.RemoveAt(lsitem235.Index)
+                    Dim playerItem5 As ListViewItem = clones55.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list5.Item(j)))
+                    clones55.Items.RemoveAt(playerItem5.Index)
                     ' Dense rank over distinct scores. With five ranks, tied scores can make the
                     ' list longer than five names.
                     If Last5 <> CInt(list5.Item(j)) Then
@@ -253,30 +246,29 @@ Partial Public Class Form1
                         i5 = i5 + 1
                     End If
                     If i5 = 1 Then
-                        namelist5.Add(lsitem235.SubItems(0).Text & " = " & lsitem235.SubItems(3).Text)
+                        namelist5.Add(playerItem5.SubItems(0).Text & " = " & playerItem5.SubItems(3).Text)
                     End If
                     If i5 = 2 Then
-                        namelist5.Add(lsitem235.SubItems(0).Text & " = " & lsitem235.SubItems(3).Text)
+                        namelist5.Add(playerItem5.SubItems(0).Text & " = " & playerItem5.SubItems(3).Text)
                     End If
                     If i5 = 3 Then
-                        namelist5.Add(lsitem235.SubItems(0).Text & " = " & lsitem235.SubItems(3).Text)
+                        namelist5.Add(playerItem5.SubItems(0).Text & " = " & playerItem5.SubItems(3).Text)
                     End If
                     If i5 = 4 Then
-                        namelist5.Add(lsitem235.SubItems(0).Text & " = " & lsitem235.SubItems(3).Text)
+                        namelist5.Add(playerItem5.SubItems(0).Text & " = " & playerItem5.SubItems(3).Text)
 
                     End If
                     If i5 = 5 Then
-                        namelist5.Add(lsitem235.SubItems(0).Text & " = " & lsitem235.SubItems(3).Text)
+                        namelist5.Add(playerItem5.SubItems(0).Text & " = " & playerItem5.SubItems(3).Text)
 
                     End If
                 Next
                 For Each line As String In namelist5
                     Dim part As String() = line.Split("=")
                     ' A count above 1 means at least one other player has this score.
-                    rank55 = emp55(CInt(part(1).Trim))
-                    If rank55 > 1 Then
-                        Dim speak4 = line & "  tie"
-                        DapiSpeak(speak4, 5000)
+                    tied55 = scoreCounts55(CInt(part(1).Trim))
+                    If tied55 > 1 Then
+                        DapiSpeak(line & "  tie", 5000)
                         Delay(TalkDelay)
                         Form6.ListViewTiebreaker.Items.Add(New ListViewItem(New String(2) {Trim(part(0)), CInt(Trim(part(1))), 0}))
 
@@ -286,38 +278,36 @@ Partial Public Class Form1
                     End If
                 Next
 
-                Dim speak5t As String = "* End of List *"
-                DapiSpeak(speak5t, 5000)
+                DapiSpeak("* End of List *", 5000)
                 Form6.ListViewTiebreaker.Columns.Item(0).Text = "Players " & Form6.ListViewTiebreaker.Items.Count
 
-            Catch ex5 As Exception
-                MessageBox.Show("Error reading file." & ex5.Message)
+            Catch ex As Exception
+                MessageBox.Show("Error reading file." & ex.Message)
 
             End Try
         End If
 
         If My.Settings.TopNumPlayers = 2 Then
             Dim list2 As New ArrayList
-            Dim index22, rank22 As Integer
-            Dim speak As String = "The Top " & My.Settings.TopNumPlayers & " Winners are... "
-            DapiSpeak(speak, 5000)
+            Dim count22, tied22 As Integer
+            DapiSpeak("The Top " & My.Settings.TopNumPlayers & " Winners are... ", 5000)
             Delay(TalkDelay)
             Try
 
-                Dim vote_list22 As New ListView()
+                Dim clones22 As New ListView()
 
-                Dim emp22 As New Dictionary(Of Integer, Integer)
+                Dim scoreCounts22 As New Dictionary(Of Integer, Integer)
                 For Each listItem22 As ListViewItem In ListView1.Items
 
                     list2.Add(CInt(listItem22.SubItems(3).Text))
-                    vote_list22.Items.Add(listItem22.Clone) 'make a copy of each to avoid adding the same one to both lists
-                    If emp22.ContainsKey(CInt(listItem22.SubItems(3).Text)) Then
+                    clones22.Items.Add(listItem22.Clone) 'make a copy of each to avoid adding the same one to both lists
+                    If scoreCounts22.ContainsKey(CInt(listItem22.SubItems(3).Text)) Then
 
-                        index22 = emp22(CInt(listItem22.SubItems(3).Text))
-                        index22 = index22 + 1
-                        emp22(CInt(listItem22.SubItems(3).Text)) = index22
+                        count22 = scoreCounts22(CInt(listItem22.SubItems(3).Text))
+                        count22 = count22 + 1
+                        scoreCounts22(CInt(listItem22.SubItems(3).Text)) = count22
                     Else
-                        emp22.Add(CInt(listItem22.SubItems(3).Text), 1)
+                        scoreCounts22.Add(CInt(listItem22.SubItems(3).Text), 1)
                     End If
 
                 Next
@@ -330,8 +320,8 @@ Partial Public Class Form1
                 Dim namelist2 As New List(Of String)
                 For j = 0 To list2.Count - 1
                     ' Same points lookup. Removing the match lets tied players be taken in turn.
-                    Dim lsitem222 As ListViewItem = vote_list22.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list2.Item(j)))
-                    vote_list22.Items.RemoveAt(lsitem222.Index)
+                    Dim playerItem2 As ListViewItem = clones22.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list2.Item(j)))
+                    clones22.Items.RemoveAt(playerItem2.Index)
                     ' Dense rank: for example, scores 20, 20, 15 give two players on rank 1 and
                     ' one on rank 2.
                     If Last2 <> CInt(list2.Item(j)) Then
@@ -339,11 +329,11 @@ Partial Public Class Form1
                         i2 = i2 + 1
                     End If
                     If i2 = 1 Then
-                        namelist2.Add(lsitem222.SubItems(0).Text & " = " & lsitem222.SubItems(3).Text)
+                        namelist2.Add(playerItem2.SubItems(0).Text & " = " & playerItem2.SubItems(3).Text)
 
                     End If
                     If i2 = 2 Then
-                        namelist2.Add(lsitem222.SubItems(0).Text & " = " & lsitem222.SubItems(3).Text)
+                        namelist2.Add(playerItem2.SubItems(0).Text & " = " & playerItem2.SubItems(3).Text)
 
                     End If
 
@@ -354,8 +344,8 @@ Partial Public Class Form1
                     Dim part As String() = line.Split("=")
                     ' Tied players at either rank are announced with "tie" and copied to the
                     ' tiebreaker list.
-                    rank22 = emp22(CInt(part(1).Trim))
-                    If rank22 > 1 Then
+                    tied22 = scoreCounts22(CInt(part(1).Trim))
+                    If tied22 > 1 Then
                         DapiSpeak(line & "  tie", 5000)
                         Delay(TalkDelay)
                         Form6.ListViewTiebreaker.Items.Add(New ListViewItem(New String(2) {Trim(part(0)), CInt(Trim(part(1))), 0}))
@@ -367,12 +357,11 @@ Partial Public Class Form1
                 Next
 
 
-                Dim speak2 As String = "* End of List *"
-                DapiSpeak(speak2, 5000)
+                DapiSpeak("* End of List *", 5000)
                 Form6.ListViewTiebreaker.Columns.Item(0).Text = "Players " & Form6.ListViewTiebreaker.Items.Count
 
-            Catch ex2 As Exception
-                MessageBox.Show("Error reading file." & ex2.Message)
+            Catch ex As Exception
+                MessageBox.Show("Error reading file." & ex.Message)
 
             End Try
 
@@ -380,24 +369,23 @@ Partial Public Class Form1
 
         If My.Settings.TopNumPlayers = 1 Then
             Dim list1 As New ArrayList
-            Dim index11, rank11 As Integer
+            Dim count11, tied11 As Integer
             ' Singular wording for a single winner.
-            Dim speak1 As String = "The Top " & My.Settings.TopNumPlayers & " Winner is... "
-            DapiSpeak(speak1, 5000)
+            DapiSpeak("The Top " & My.Settings.TopNumPlayers & " Winner is... ", 5000)
             Delay(TalkDelay)
             Try
-                Dim vote_list11 As New ListView()
-                Dim emp11 As New Dictionary(Of Integer, Integer)
+                Dim clones11 As New ListView()
+                Dim scoreCounts11 As New Dictionary(Of Integer, Integer)
                 For Each listItem11 As ListViewItem In ListView1.Items
                     list1.Add(CInt(listItem11.SubItems(3).Text))
-                    vote_list11.Items.Add(listItem11.Clone) 'make a copy of each to avoid adding the same one to both lists
-                    If emp11.ContainsKey(CInt(listItem11.SubItems(3).Text)) Then
+                    clones11.Items.Add(listItem11.Clone) 'make a copy of each to avoid adding the same one to both lists
+                    If scoreCounts11.ContainsKey(CInt(listItem11.SubItems(3).Text)) Then
 
-                        index11 = emp11(CInt(listItem11.SubItems(3).Text))
-                        index11 = index11 + 1
-                        emp11(CInt(listItem11.SubItems(3).Text)) = index11
+                        count11 = scoreCounts11(CInt(listItem11.SubItems(3).Text))
+                        count11 = count11 + 1
+                        scoreCounts11(CInt(listItem11.SubItems(3).Text)) = count11
                     Else
-                        emp11.Add(CInt(listItem11.SubItems(3).Text), 1)
+                        scoreCounts11.Add(CInt(listItem11.SubItems(3).Text), 1)
                     End If
 
                 Next
@@ -409,8 +397,8 @@ Partial Public Class Form1
                 Dim namelist1 As New List(Of String)
                 For j = 0 To list1.Count - 1
                     ' Same points lookup. Removing the match lets tied players be taken in turn.
-                    Dim lsitem221 As ListViewItem = vote_list11.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list1.Item(j)))
-                    vote_list11.Items.RemoveAt(lsitem221.Index)
+                    Dim playerItem1 As ListViewItem = clones11.Items.Cast(Of ListViewItem).First(Function(x) CInt(x.SubItems(3).Text) = CInt(list1.Item(j)))
+                    clones11.Items.RemoveAt(playerItem1.Index)
                     If Last1 <> CInt(list1.Item(j)) Then
                         Last1 = list1.Item(j)
                         i1 = i1 + 1
@@ -418,7 +406,7 @@ Partial Public Class Form1
                     ' Everyone on the highest score is kept, so a tie for first announces several
                     ' names, each marked as a tie.
                     If i1 = 1 Then
-                        namelist1.Add(lsitem221.SubItems(0).Text & " = " & lsitem221.SubItems(3).Text)
+                        namelist1.Add(playerItem1.SubItems(0).Text & " = " & playerItem1.SubItems(3).Text)
                     End If
 
 
@@ -426,10 +414,9 @@ Partial Public Class Form1
                 For Each line As String In namelist1
                     Dim part As String() = line.Split("=")
                     ' A count above 1 here means first place is shared.
-                    rank11 = emp11(CInt(part(1).Trim))
-                    If rank11 > 1 Then
-                        Dim speak4 = line & "  tie"
-                        DapiSpeak(speak4, 5000)
+                    tied11 = scoreCounts11(CInt(part(1).Trim))
+                    If tied11 > 1 Then
+                        DapiSpeak(line & "  tie", 5000)
                         Delay(TalkDelay)
                         Form6.ListViewTiebreaker.Items.Add(New ListViewItem(New String(2) {Trim(part(0)), CInt(Trim(part(1))), 0}))
                     Else
@@ -438,12 +425,11 @@ Partial Public Class Form1
                     End If
                 Next
 
-                Dim speak2t As String = "* End of List *"
-                DapiSpeak(speak2t, 5000)
+                DapiSpeak("* End of List *", 5000)
                 Form6.ListViewTiebreaker.Columns.Item(0).Text = "Players " & Form6.ListViewTiebreaker.Items.Count
 
-            Catch ex1 As Exception
-                MessageBox.Show("Error reading file." & ex1.Message)
+            Catch ex As Exception
+                MessageBox.Show("Error reading file." & ex.Message)
 
             End Try
         End If
