@@ -53,16 +53,16 @@ Partial Public Class Form1
         ' from the current round are read. With no marker, x ends at 0 and the whole text is
         ' scanned.
         For i As Integer = RichTextBox1.Lines.Count - 1 To 0 Step -1
-            Dim item = RichTextBox1.Lines(i)
-            If item.Contains("** Get Ready to Play 21... **") Then
+            Dim chatLine = RichTextBox1.Lines(i)
+            If chatLine.Contains("** Get Ready to Play 21... **") Then
                 Exit For
             End If
             x = x - 1
         Next
         For s As Integer = x To RichTextBox1.Lines.Count - 1
             If RichTextBox1.Lines(s).Contains("ESP from") Then
-                Dim i As String = RichTextBox1.Lines(s)
-                Dim result() As String = i.Split(New Char() {":"c})
+                Dim chatLine As String = RichTextBox1.Lines(s)
+                Dim result() As String = chatLine.Split(New Char() {":"c})
                 If IsNumeric(result(1).Trim) Then
                     Dim aNumber As Integer = EspNumber(result(1).Trim)
                     ' Only the text after the first colon is read as the number, and one too large
@@ -295,7 +295,7 @@ Partial Public Class Form1
 
             ' The candidate pool is built only when no winners are recorded. Each entry ends in
             ' "|", so Split below yields the bare name.
-            If list.Count = 0 Then
+            If dpWinnerList.Count = 0 Then
                 For i = 0 To ListView1.Items.Count - 1
                     line = ListView1.Items(i)
                     names.Add(line.SubItems(0).Text & "|")
@@ -311,9 +311,9 @@ Partial Public Class Form1
                 users = winner.Split("|")
                 User = users(0)
 
-                list.Add(winner)
+                dpWinnerList.Add(winner)
                 ' The winners are saved after every draw, so they persist to the next run.
-                My.Settings.DPWinners = list
+                My.Settings.DPWinners = dpWinnerList
                 My.Settings.Save()
 
                 DapiSpeak("Drawing a Player at Random... ", 5000)
@@ -334,7 +334,7 @@ Partial Public Class Form1
                 ' Clearing the winners lets the next click rebuild the pool from the current
                 ' players.
                 If result = DialogResult.Yes Then
-                    list.clear()
+                    dpWinnerList.clear()
                 End If
             End If
         End If
@@ -347,7 +347,7 @@ Partial Public Class Form1
         ESPDelay = My.Settings.ESPDelay
 
         ' Each winner entry is "name|", and only the part before the bar is spoken.
-        If list.count = 0 Then
+        If dpWinnerList.count = 0 Then
             Dim message As String = "No players have been called!"
             Dim title As String = "Players not found!"
             Dim MB As DialogResult = MessageBox.Show(message, title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -358,7 +358,7 @@ Partial Public Class Form1
             DapiSpeak("The DP Winners are... ", 5000)
             Delay(TalkDelay)
 
-            For Each line In list
+            For Each line In dpWinnerList
                 users = line.Split("|")
                 DapiSpeak(users(0), 5000)
                 Delay(TalkDelay)

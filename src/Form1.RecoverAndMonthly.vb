@@ -30,8 +30,6 @@ Partial Public Class Form1
                 Delay(TalkDelay)
                 'Begin Top 3
                 Try
-                    ' This local list shadows the field of the same name. The DP winners section
-                    ' further down reads the field, not this list.
                     Dim list As New ArrayList
                     Dim lv As New ListView
                     ' Maps each score to the number of players holding it, so a count above 1
@@ -86,17 +84,17 @@ Partial Public Class Form1
 
 
                     Next
-                    For Each StrCount As String In TopItems
+                    For Each topLine As String In TopItems
                         ' The part after "=" is the score. It is looked up in dic to see whether
                         ' it is shared.
-                        Dim BetCount() As String = StrCount.Split("=")
-                        Dim intCount As Integer = dic.Item(BetCount(1).Trim)
+                        Dim parts() As String = topLine.Split("=")
+                        Dim intCount As Integer = dic.Item(parts(1).Trim)
                         If intCount > 1 Then
-                            Dim strTieText As String = StrCount & "  tie"
+                            Dim strTieText As String = topLine & "  tie"
                             DapiSpeak(strTieText, 5000)
                             Delay(TalkDelay)
                         Else
-                            DapiSpeak(StrCount, 5000)
+                            DapiSpeak(topLine, 5000)
                             Delay(TalkDelay)
                         End If
                     Next
@@ -158,15 +156,15 @@ Partial Public Class Form1
                             TopItems.Add(dlv.SubItems(0).Text & " = " & dlv.SubItems(3).Text)
                         End If
                     Next
-                    For Each StrCount As String In TopItems
-                        Dim BetCount() As String = StrCount.Split("=")
-                        Dim intCount As Integer = dic.Item(BetCount(1).Trim)
+                    For Each topLine As String In TopItems
+                        Dim parts() As String = topLine.Split("=")
+                        Dim intCount As Integer = dic.Item(parts(1).Trim)
                         If intCount > 1 Then
-                            Dim strTieText As String = StrCount & "  tie"
+                            Dim strTieText As String = topLine & "  tie"
                             DapiSpeak(strTieText, 5000)
                             Delay(TalkDelay)
                         Else
-                            DapiSpeak(StrCount, 5000)
+                            DapiSpeak(topLine, 5000)
                             Delay(TalkDelay)
                         End If
                     Next
@@ -230,15 +228,15 @@ Partial Public Class Form1
 
 
                     Next
-                    For Each StrCount As String In TopItems
-                        Dim BetCount() As String = StrCount.Split("=")
-                        Dim intCount As Integer = dic.Item(BetCount(1).Trim)
+                    For Each topLine As String In TopItems
+                        Dim parts() As String = topLine.Split("=")
+                        Dim intCount As Integer = dic.Item(parts(1).Trim)
                         If intCount > 1 Then
-                            Dim strTieText As String = StrCount & "  tie"
+                            Dim strTieText As String = topLine & "  tie"
                             DapiSpeak(strTieText, 5000)
                             Delay(TalkDelay)
                         Else
-                            DapiSpeak(StrCount, 5000)
+                            DapiSpeak(topLine, 5000)
                             Delay(TalkDelay)
                         End If
                     Next
@@ -293,15 +291,15 @@ Partial Public Class Form1
                         End If
 
                     Next
-                    For Each StrCount As String In TopItems
-                        Dim BetCount() As String = StrCount.Split("=")
-                        Dim intCount As Integer = dic.Item(BetCount(1).Trim)
+                    For Each topLine As String In TopItems
+                        Dim parts() As String = topLine.Split("=")
+                        Dim intCount As Integer = dic.Item(parts(1).Trim)
                         If intCount > 1 Then
-                            Dim strTieText As String = StrCount & "  tie"
+                            Dim strTieText As String = topLine & "  tie"
                             DapiSpeak(strTieText, 5000)
                             Delay(TalkDelay)
                         Else
-                            DapiSpeak(StrCount, 5000)
+                            DapiSpeak(topLine, 5000)
                             Delay(TalkDelay)
                         End If
                     Next
@@ -355,15 +353,15 @@ Partial Public Class Form1
 
 
                     Next
-                    For Each StrCount As String In TopItems
-                        Dim BetCount() As String = StrCount.Split("=")
-                        Dim intCount As Integer = dic.Item(BetCount(1).Trim)
+                    For Each topLine As String In TopItems
+                        Dim parts() As String = topLine.Split("=")
+                        Dim intCount As Integer = dic.Item(parts(1).Trim)
                         If intCount > 1 Then
-                            Dim strTieText As String = StrCount & "  tie"
+                            Dim strTieText As String = topLine & "  tie"
                             DapiSpeak(strTieText, 5000)
                             Delay(TalkDelay)
                         Else
-                            DapiSpeak(StrCount, 5000)
+                            DapiSpeak(topLine, 5000)
                             Delay(TalkDelay)
                         End If
                     Next
@@ -377,9 +375,9 @@ Partial Public Class Form1
             End If
 
 
-            ' This is the field, late-bound through Object, set during recovery from
+            ' dpWinnerList is late-bound through Object, set during recovery from
             ' My.Settings.DPWinners.
-            If list.count = 0 Then
+            If dpWinnerList.count = 0 Then
                 Dim msg, title As String
                 Dim response As DialogResult
                 msg = "No players have been called!"
@@ -392,7 +390,7 @@ Partial Public Class Form1
                 Dim strDPWinners As String = "The DP Winners are... "
                 DapiSpeak(strDPWinners, 5000)
                 Delay(TalkDelay)
-                For Each item As String In list
+                For Each item As String In dpWinnerList
                     ' Entries are "|"-delimited. Only the first field is spoken.
                     Dim DPWinners() As String = item.Split("|")
                     DapiSpeak(DPWinners(0), 5000)
@@ -469,7 +467,7 @@ Partial Public Class Form1
 
         Form5.TextBoxTotalJackpotAmount.Text = My.Settings.JackpotTotal
         listDonators = My.Settings.JackpotDonators
-        list = My.Settings.DPWinners
+        dpWinnerList = My.Settings.DPWinners
 
         ' On the final round there is no next round to start, so only the score listing is left.
         If eachRound = numRounds Then

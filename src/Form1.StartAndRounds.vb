@@ -218,7 +218,7 @@ Partial Public Class Form1
         'Variables
         Dim Message As String
         Dim Start As Integer
-        Dim lines As String()
+        Dim parts As String()
         Dim temp As String
         Dim found As Integer
         Dim hostFound As Boolean
@@ -249,8 +249,8 @@ Partial Public Class Form1
         'Re Set Current Round to 0 for new game
         My.Settings.currentRound = 0
         'Also reset dpwinners list
-        list.clear()
-        My.Settings.DPWinners = list
+        dpWinnerList.clear()
+        My.Settings.DPWinners = dpWinnerList
 
         'Enable Jackpot Menu Item
         JackpotToolStripMenuItem.Enabled = True
@@ -289,9 +289,9 @@ Partial Public Class Form1
             ' HostName setting keeps its old value.
             found = temp.IndexOf("** Welcome to the Game of 21 **")
             If found <> -1 Then
-                lines = temp.Split(":")
+                parts = temp.Split(":")
                 ' The host name is everything before the first colon of the greeting line.
-                hostName = lines(0)
+                hostName = parts(0)
                 My.Settings.HostName = hostName
                 My.Settings.Save()
                 Message = "Your Host is " & hostName
@@ -503,9 +503,9 @@ Partial Public Class Form1
         Dim Message As String
         Dim temp As String
         Dim NumHold() As String
-        Dim center As String
+        Dim chatLine As String
         Dim item As ListViewItem
-        Dim value As String
+        Dim playerName As String
         Dim newNumber As Integer
         Dim item2 As ListViewItem
         Dim add(3) As String
@@ -549,8 +549,8 @@ Partial Public Class Form1
 
         'Loop through text window searching for ESP numbers sent to hoster
         For Start = Begin To RichTextBox1.Lines.Count - 1
-            center = RichTextBox1.Lines(Start)
-            If center.Contains("ESP from") Then
+            chatLine = RichTextBox1.Lines(Start)
+            If chatLine.Contains("ESP from") Then
                 ' Only the text between the first and second colon is read as the number.
                 NumHold = RichTextBox1.Lines(Start).Split(":")
                 '  Catch false numbers
@@ -562,10 +562,10 @@ Partial Public Class Form1
                     newNumber = EspNumber(NumHold(1).Trim)
                     ' Drops nine characters, the length of "ESP from ", so a line starting with
                     ' that prefix leaves just the sender's name.
-                    value = NumHold(0).Substring(9)
+                    playerName = NumHold(0).Substring(9)
 
                     ' Matches the first column only, against the whole name rather than a prefix.
-                    item2 = If(ListView1.Items.Count = 0, Nothing, ListView1.FindItemWithText(value, False, 0, False))
+                    item2 = If(ListView1.Items.Count = 0, Nothing, ListView1.FindItemWithText(playerName, False, 0, False))
                     'Check if no player exists and then add to ListView
                     'Else statement sets and confirms value is set
                     If item2 Is Nothing Then
@@ -581,7 +581,7 @@ Partial Public Class Form1
                         ListView1.Items.Add(item3)
 
                         'Set Player Name
-                        item3.SubItems(0).Text = value
+                        item3.SubItems(0).Text = playerName
                         'Set Total Score
                         item3.SubItems(2).Text = "0"
                         'If All Rounds Score is empty for some reason add 0

@@ -11,7 +11,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Field initializers, including the settings reads and the random draw above, run before this
+    ''' Field initializers, including the settings reads and the random draw below, run before this
     ''' body, so none of them can use controls.
     ''' </summary>
     Public Sub New()
@@ -39,7 +39,7 @@ Partial Public Class Form1
     ''' </summary>
     Dim rndPos As Integer = rndPosNumber.Next(1, 8)
     Dim names = New System.Collections.ArrayList()
-    Dim list = New System.Collections.ArrayList()
+    Dim dpWinnerList = New System.Collections.ArrayList()
     ''' <summary>
     ''' Starts at 0, so it is not a drawn number until it is assigned.
     ''' </summary>

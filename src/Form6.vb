@@ -135,7 +135,7 @@ Public Class Form6
     End Sub
 
     Private Sub btnGetNumber_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnGetNumber.MouseClick
-        Dim LinesTotal, Item As Integer
+        Dim LinesTotal, lineIndex As Integer
         Dim sLine As String
         Dim NumArray() As String
         Dim nlvItem As ListViewItem
@@ -153,8 +153,8 @@ Public Class Form6
 
         LinesTotal = Form1.RichTextBox1.Lines.Count()
 
-        For Item = Form1.RichTextBox1.Lines.Count - 1 To 0 Step -1
-            sLine = Form1.RichTextBox1.Lines(Item)
+        For lineIndex = Form1.RichTextBox1.Lines.Count - 1 To 0 Step -1
+            sLine = Form1.RichTextBox1.Lines(lineIndex)
             If sLine.Contains("* Starting Tiebreaker *") Then Exit For
             LinesTotal -= 1
         Next
