@@ -3,7 +3,6 @@ Imports System.Net.Sockets
 Imports System.Windows.Forms
 Imports System.Windows.Forms.ListView
 Imports System.Threading
-Imports System.Runtime.InteropServices
 
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
@@ -72,16 +71,6 @@ Partial Public Class Form1
     're-check the status of virtual zoom
     Private Declare Function DapiIsVZThere Lib "vzdapi.dll" _
       () As Boolean
-    ' Get screen text / Unicode version
-    Private Declare Function DapiGetText Lib "vzdapi.dll" _
-    (ByVal Buffer As String, ByVal length As Integer, ByVal Timeout As Integer) As String
-    'text to speech
-    Private Declare Function DapiSpeak Lib "vzdapi.dll" _
-      (<MarshalAs(UnmanagedType.LPStr)> ByVal txt As String, ByVal Timeout As Integer) As Boolean
-    'text to speech with avatar
-    Private Declare Function DapiESP Lib "vzdapi.dll" _
-    (<MarshalAs(UnmanagedType.LPStr)> ByVal Avatar As String, <MarshalAs(UnmanagedType.LPStr)> ByVal txt As String, _
-     ByVal Timeout As Integer) As Boolean
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -4,7 +4,7 @@ Imports System.Runtime.InteropServices
 '*****************************************************************************************
 '               Globals - Shared by all forms
 '               Game settings in use, jackpot donators, macros, the wait between
-'               lines, the Dapi calls of the jackpot, settings and tiebreaker forms and
+'               lines, the Dapi calls that the forms share and
 '               the reading of a number sent by ESP
 '*****************************************************************************************
 Module Globals
